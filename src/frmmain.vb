@@ -763,13 +763,15 @@ Public Class frmmain
         web阿里客户.Dispose()
     End Sub
     ''' <summary>
-    ''' Timer1_Tick calls this every tick, so a lasting failure shows a message box on each tick.
+    ''' Timer1_Tick calls this every tick. A platform that cannot trim the working set throws
+    ''' Win32Exception, which is passed over; any other failure shows a message box.
     ''' </summary>
     Private Sub ReduceMemory()
         Try
             Dim lng As IntPtr = New IntPtr(5)
             Process.GetCurrentProcess.MinWorkingSet = lng
             Process.GetCurrentProcess.MinWorkingSet = lng
+        Catch ex As System.ComponentModel.Win32Exception
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

@@ -5,7 +5,6 @@ Public Class frmshow
     ''' reuse it, and closes at once.
     ''' </summary>
     Private Sub frmshow_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.WindowState = FormWindowState.Minimized
         frmshowgethtml = LobDotCn(frmlu, True)
         frmlu = ""
         Me.Dispose()

@@ -23,7 +23,6 @@ Public Class frmshow1
     ''' does not reuse it, and closes at once.
     ''' </summary>
     Private Sub frmshow1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.WindowState = FormWindowState.Minimized
         frmshowgethtml1 = LobDotCn(frmlu1, True)
         frmlu1 = ""
         Me.Dispose()

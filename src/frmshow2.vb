@@ -29,7 +29,6 @@ Public Class frmshow2
     End Sub
 
     Private Sub frmshow2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.WindowState = FormWindowState.Minimized
         frmshowgethtml2 = LobDotCn(frmlu2, True)
         frmlu2 = ""
         Me.Dispose()

@@ -6,7 +6,6 @@ Public Class frmshow3
     ''' Fetches frmlu3 into frmshowgethtml3 on load, clears the address, then closes.
     ''' </summary>
     Private Sub frmshow3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.WindowState = FormWindowState.Minimized
         frmshowgethtml3 = LobDotCn(frmlu3, True)
         frmlu3 = ""
         Me.Dispose()

@@ -6,7 +6,6 @@ Public Class frmshow4
     ''' Fetches frmlu4 into frmshowgethtml4 on load, clears the address, then closes.
     ''' </summary>
     Private Sub frmshow4_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.WindowState = FormWindowState.Minimized
         frmshowgethtml4 = LobDotCn(frmlu4, True)
         frmlu4 = ""
         Me.Dispose()
