@@ -365,6 +365,7 @@ Partial Class frmmain
         '
         'DataGridView2
         '
+        Me.DataGridView2.AllowUserToAddRows = False
         Me.DataGridView2.BackgroundColor = System.Drawing.Color.White
         Me.DataGridView2.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridView2.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.序, Me.单位名称, Me.法人, Me.联系人, Me.职位, Me.电话, Me.手机, Me.传真, Me.地址, Me.邮箱, Me.邮编, Me.主页, Me.主营产品, Me.公司简介, Me.来路})
