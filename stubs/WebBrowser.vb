@@ -6,7 +6,6 @@ Namespace Global.System.Windows.Forms
         Inherits Control
 
         Private mbyt_page As Byte() = New Byte() {}
-        Private mstr_url As String = "about:blank"
         Private mstr_charset As String = Global.System.Text.Encoding.Default.WebName
 
         Public Event DocumentCompleted As WebBrowserDocumentCompletedEventHandler
@@ -32,7 +31,6 @@ Namespace Global.System.Windows.Forms
         ''' </summary>
         Public Sub Navigate(ByVal urlString As String)
             ReadyState = WebBrowserReadyState.Loading
-            mstr_url = urlString
             Dim client As New Net.WebClient
             AddHandler client.DownloadDataCompleted,
                 Sub(sender As Object, e As Net.DownloadDataCompletedEventArgs)
@@ -44,7 +42,7 @@ Namespace Global.System.Windows.Forms
                     client.Dispose()
                     If IsDisposed Then Exit Sub
                     ReadyState = WebBrowserReadyState.Complete
-                    RaiseEvent DocumentCompleted(Me, New WebBrowserDocumentCompletedEventArgs(New Uri(mstr_url)))
+                    RaiseEvent DocumentCompleted(Me, New WebBrowserDocumentCompletedEventArgs(New Uri(urlString)))
                 End Sub
             client.DownloadDataAsync(New Uri(urlString))
         End Sub
