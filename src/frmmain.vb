@@ -546,10 +546,9 @@ Public Class frmmain
         If Sblu_第一次 = False Then
             Sblu_第一次 = True
             ' Val of the thread count decides how many workers start. Values above 3 still start
-            ' only three. Each worker needs an item at its index, so fewer links than workers
-            ' makes the indexer throw.
+            ' only three. A worker whose index is past the last link is skipped.
             If Val(txt线程.Text) >= 1 Then
-                If list客户地址.Items.Item(sint_条数).ToString() <> "" Then
+                If sint_条数 <= sint_总条数 AndAlso list客户地址.Items.Item(sint_条数).ToString() <> "" Then
                     frmshow.Show()
                     frmshow.web阿里客户.Navigate(list客户地址.Items.Item(sint_条数).ToString())
                 End If
@@ -557,7 +556,7 @@ Public Class frmmain
 
             If Val(txt线程.Text) >= 2 Then
                 sint_条数 = sint_条数 + 1
-                If list客户地址.Items.Item(sint_条数).ToString() <> "" Then
+                If sint_条数 <= sint_总条数 AndAlso list客户地址.Items.Item(sint_条数).ToString() <> "" Then
                     frmshow1.Show()
                     frmshow1.web阿里客户.Navigate(list客户地址.Items.Item(sint_条数).ToString())
                 End If
@@ -565,7 +564,7 @@ Public Class frmmain
 
             If Val(txt线程.Text) >= 3 Then
                 sint_条数 = sint_条数 + 1
-                If list客户地址.Items.Item(sint_条数).ToString() <> "" Then
+                If sint_条数 <= sint_总条数 AndAlso list客户地址.Items.Item(sint_条数).ToString() <> "" Then
                     frmshow2.Show()
                     frmshow2.web阿里客户.Navigate(list客户地址.Items.Item(sint_条数).ToString())
                 End If

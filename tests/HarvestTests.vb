@@ -69,6 +69,20 @@ Public Class HarvestTests
     End Sub
 
     <Fact>
+    Public Sub HarvestWithFewerLinksThanWorkersTakesTheOneMatch()
+        Ui.RunWithSite(Sub()
+                           Using main As frmmain = Search("阿里巴巴", "机械")
+                               Assert.True(Ui.WaitUntil(Function() main.web阿里巴巴.ReadyState = WebBrowserReadyState.Complete))
+                               main.btn全启动.PerformClick()
+                               Assert.True(Ui.WaitUntil(Function() main.DataGridView2.Rows.Count >= 1))
+                               Ui.Pump(2)
+                               Assert.Equal("北京重工机械有限公司|马重|010-62000001|13600000001|010-62000101|北京市海淀区中关村大街15号", Assert.Single(Rows(main)))
+                               Assert.Empty(Ui.Boxes)
+                           End Using
+                       End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TrialHarvestStopsAfterTenRecords()
         Ui.RunWithSite(Sub()
                            Using main As frmmain = Search("阿里巴巴", "服装")
