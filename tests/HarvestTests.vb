@@ -14,6 +14,12 @@ Public Class HarvestTests
         Return main
     End Function
 
+    ''' <summary>Waits for the search page to load, as a user does, then presses 启动.</summary>
+    Private Shared Sub StartHarvest(ByVal main As frmmain)
+        Assert.True(Ui.WaitUntil(Function() main.web阿里巴巴.ReadyState = WebBrowserReadyState.Complete))
+        main.btn全启动.PerformClick()
+    End Sub
+
     Private Shared Function Rows(ByVal main As frmmain) As List(Of String)
         Return main.DataGridView2.Rows.Cast(Of DataGridViewRow).Select(
             Function(r) String.Join("|", {1, 3, 5, 6, 7, 8}.Select(Function(c) Convert.ToString(r.Cells(c).Value)))).ToList()
@@ -54,8 +60,7 @@ Public Class HarvestTests
     Public Sub HarvestFillsTheGridWithTheMatchingCompanies()
         Ui.RunWithSite(Sub()
                            Using main As frmmain = Search("阿里巴巴", "服装", "浙江", "杭州", "生产加工", "企业会员")
-                               Assert.True(Ui.WaitUntil(Function() main.web阿里巴巴.ReadyState = WebBrowserReadyState.Complete))
-                               main.btn全启动.PerformClick()
+                               StartHarvest(main)
                                Assert.True(main.Timer1.Enabled)
                                Assert.True(Ui.WaitUntil(Function() main.DataGridView2.Rows.Count >= 3))
                                Ui.Pump(3)
@@ -72,8 +77,7 @@ Public Class HarvestTests
     Public Sub HarvestWithFewerLinksThanWorkersTakesTheOneMatch()
         Ui.RunWithSite(Sub()
                            Using main As frmmain = Search("阿里巴巴", "机械")
-                               Assert.True(Ui.WaitUntil(Function() main.web阿里巴巴.ReadyState = WebBrowserReadyState.Complete))
-                               main.btn全启动.PerformClick()
+                               StartHarvest(main)
                                Assert.True(Ui.WaitUntil(Function() main.DataGridView2.Rows.Count >= 1))
                                Ui.Pump(2)
                                Assert.Equal("北京重工机械有限公司|马重|010-62000001|13600000001|010-62000101|北京市海淀区中关村大街15号", Assert.Single(Rows(main)))
@@ -86,8 +90,7 @@ Public Class HarvestTests
     Public Sub TrialHarvestStopsAfterTenRecords()
         Ui.RunWithSite(Sub()
                            Using main As frmmain = Search("阿里巴巴", "服装")
-                               Assert.True(Ui.WaitUntil(Function() main.web阿里巴巴.ReadyState = WebBrowserReadyState.Complete))
-                               main.btn全启动.PerformClick()
+                               StartHarvest(main)
                                Assert.True(Ui.WaitUntil(Function() Ui.Boxes.Count > 0, 60))
                                Assert.StartsWith("未注册!只能搜索10条记录!", Assert.Single(Ui.Boxes))
                                Assert.False(main.Timer1.Enabled)

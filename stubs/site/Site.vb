@@ -4,6 +4,7 @@
 ' companies.txt beside it, and each company's contact page. Anything else gets 404.
 Public Module Site
     Private ReadOnly GB2312 As Text.Encoding = Text.Encoding.GetEncoding("GB2312")
+    Private ReadOnly Companies As List(Of String()) = LoadCompanies()
 
     Sub Main()
         Start()
@@ -61,13 +62,12 @@ Public Module Site
     End Function
 
     Private Sub Answer(ByVal url As Uri, ByRef status As String, ByRef contentType As String, ByRef body As Byte())
-        Dim companies As List(Of String()) = LoadCompanies()
         If url.Host = "search.china.alibaba.com" And url.AbsolutePath = "/company/company_search.htm" Then
             status = "200 OK"
             contentType = "text/html; charset=gb2312"
-            body = GB2312.GetBytes(SearchPage(companies, Web.HttpUtility.ParseQueryString(url.Query, GB2312)))
+            body = GB2312.GetBytes(SearchPage(Web.HttpUtility.ParseQueryString(url.Query, GB2312)))
         ElseIf url.Host.EndsWith(".cn.alibaba.com") And url.AbsolutePath = "/page/contactinfo.htm" Then
-            Dim company As String() = companies.FirstOrDefault(Function(c) c(0) & ".cn.alibaba.com" = url.Host)
+            Dim company As String() = Companies.FirstOrDefault(Function(c) c(0) & ".cn.alibaba.com" = url.Host)
             If company Is Nothing Then Exit Sub
             status = "200 OK"
             contentType = "text/html; charset=utf-8"
@@ -86,9 +86,9 @@ Public Module Site
     ''' (memberlevel=free, or memberlevel=pm with pmType person or enterprise), then pages by
     ''' pageSize and beginPage.
     ''' </summary>
-    Private Function SearchPage(ByVal companies As List(Of String()), ByVal query As Specialized.NameValueCollection) As String
+    Private Function SearchPage(ByVal query As Specialized.NameValueCollection) As String
         Dim keywords As String = If(query("keywords"), "").Trim
-        Dim found As List(Of String()) = companies.Where(Function(c) _
+        Dim found As List(Of String()) = Companies.Where(Function(c) _
             (keywords = "" OrElse c(1).Contains(keywords) OrElse c(6).Contains(keywords)) AndAlso
             (query("province") Is Nothing OrElse c(2) = query("province")) AndAlso
             (query("city") Is Nothing OrElse c(3) = query("city")) AndAlso
