@@ -514,8 +514,8 @@ Public Class frmmain
     Private Sub 取得客户页路径(ByVal lstr_搜索结果 As String)
         If lstr_搜索结果 <> "" Then
             lint_总页数 = get_alibabapage(lstr_搜索结果)
-            ' The text is converted implicitly, so a non-numeric start page throws here.
-            lint_页次 = Me.txt起始页.Text.Trim
+            ' Val reads a blank or non-numeric start page as 0 instead of throwing.
+            lint_页次 = Val(Me.txt起始页.Text.Trim)
             Dim lstr_url As String
             lstr_url = Replace(DataGridView1.Item(3, 0).Value, "&beginPage=" + Me.txt起始页.Text.Trim, "&beginPage=" + lint_页次.ToString)
             txt网址.Text = lstr_url

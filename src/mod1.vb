@@ -35,16 +35,14 @@ Module mod1
 
         Dim strRet As String
 
-        ' Default is the system ANSI code page, which matches GB2312 only on simplified-Chinese
-        ' Windows.
         If (IsGb2312 = True) Then
             '获取2进制字节流 
 
             byteArray = xmlhttp.ResponseBody
 
-            ' 将byte数组按系统默认编码转换为字符串 
+            ' 将byte数组按GB2312编码转换为字符串 
 
-            strRet = System.Text.Encoding.Default.GetString(byteArray)
+            strRet = System.Text.Encoding.GetEncoding("GB2312").GetString(byteArray)
         Else
             '/ 获取服务器返回的html字符串 
 

@@ -41,6 +41,12 @@ Public Class HarvestTests
                                Ui.Pump(1)
                                Assert.Equal(WebBrowserReadyState.Uninitialized, main.web阿里巴巴.ReadyState)
                            End Using
+                           Using main As New frmmain
+                               main.Show()
+                               main.txt起始页.Text = ""
+                               main.bun提交.PerformClick()
+                               Assert.EndsWith("&beginPage=0", main.txt网址.Text)
+                           End Using
                        End Sub)
     End Sub
 

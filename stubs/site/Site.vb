@@ -70,8 +70,8 @@ Public Module Site
             Dim company As String() = Companies.FirstOrDefault(Function(c) c(0) & ".cn.alibaba.com" = url.Host)
             If company Is Nothing Then Exit Sub
             status = "200 OK"
-            contentType = "text/html; charset=utf-8"
-            body = Text.Encoding.UTF8.GetBytes(ContactPage(company))
+            contentType = "text/html; charset=gb2312"
+            body = GB2312.GetBytes(ContactPage(company))
         End If
     End Sub
 
@@ -84,7 +84,7 @@ Public Module Site
     ''' <summary>
     ''' Filters by keywords (in the name or the products), province, city, biztype and member level
     ''' (memberlevel=free, or memberlevel=pm with pmType person or enterprise), then pages by
-    ''' pageSize and beginPage.
+    ''' pageSize and beginPage (page 1 when it is missing or below 1).
     ''' </summary>
     Private Function SearchPage(ByVal query As Specialized.NameValueCollection) As String
         Dim keywords As String = If(query("keywords"), "").Trim
@@ -96,7 +96,7 @@ Public Module Site
             (query("memberlevel") <> "free" OrElse c(5) = "free") AndAlso
             (query("memberlevel") <> "pm" OrElse (c(5) <> "free" AndAlso (query("pmType") Is Nothing OrElse c(5) = query("pmType"))))).ToList()
         Dim pageSize As Integer = If(query("pageSize") Is Nothing, 20, CInt(query("pageSize")))
-        Dim beginPage As Integer = If(query("beginPage") Is Nothing, 1, CInt(query("beginPage")))
+        Dim beginPage As Integer = Math.Max(1, CInt(Val(query("beginPage"))))
         Dim pages As Integer = (found.Count + pageSize - 1) \ pageSize
         Dim html As New Text.StringBuilder("<html><head><meta http-equiv=""Content-Type"" content=""text/html; charset=gb2312""><title>公司搜索</title></head><body>" & vbCrLf & "<ul>" & vbCrLf)
         For Each c As String() In found.Skip((beginPage - 1) * pageSize).Take(pageSize)
@@ -111,7 +111,7 @@ Public Module Site
     ''' <summary>A hidden mobile is served as the link that asks the visitor to log in.</summary>
     Private Function ContactPage(ByVal c As String()) As String
         Dim mobile As String = If(c(9) = "hidden", "<a class=""mobilephone"" href=""javascript:void(0)"" onmousedown=""return aliclick(this,'?tracelog=wp_widget_contact_side_viewmobilephone')"">登录后可见</a>", c(9))
-        Return "<html><head><meta http-equiv=""Content-Type"" content=""text/html; charset=utf-8""><title>" & c(1) & "</title></head><body>" & vbCrLf &
+        Return "<html><head><meta http-equiv=""Content-Type"" content=""text/html; charset=gb2312""><title>" & c(1) & "</title></head><body>" & vbCrLf &
             "<div class=""m-header""><h3>联系方式</h3></div>" & vbCrLf &
             "<div class=""m-content"">" & vbCrLf &
             "<h4>" & c(1) & "</h4>" & vbCrLf &
