@@ -34,7 +34,7 @@ Partial Class frmmain
         Me.PictureBox1 = New System.Windows.Forms.PictureBox
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
         Me.cbo引擎 = New System.Windows.Forms.ComboBox
-        Me.bun提交 = New System.Windows.Forms.Button
+        Me.btn提交 = New System.Windows.Forms.Button
         Me.GroupBox3 = New System.Windows.Forms.GroupBox
         Me.Label8 = New System.Windows.Forms.Label
         Me.cbo会员等级 = New System.Windows.Forms.ComboBox
@@ -196,15 +196,15 @@ Partial Class frmmain
         Me.cbo引擎.Size = New System.Drawing.Size(204, 20)
         Me.cbo引擎.TabIndex = 0
         '
-        'bun提交
+        'btn提交
         '
-        Me.bun提交.Font = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.bun提交.Location = New System.Drawing.Point(17, 423)
-        Me.bun提交.Name = "bun提交"
-        Me.bun提交.Size = New System.Drawing.Size(214, 27)
-        Me.bun提交.TabIndex = 14
-        Me.bun提交.Text = "提交搜索(Enter)"
-        Me.bun提交.UseVisualStyleBackColor = True
+        Me.btn提交.Font = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.btn提交.Location = New System.Drawing.Point(17, 423)
+        Me.btn提交.Name = "btn提交"
+        Me.btn提交.Size = New System.Drawing.Size(214, 27)
+        Me.btn提交.TabIndex = 14
+        Me.btn提交.Text = "提交搜索(Enter)"
+        Me.btn提交.UseVisualStyleBackColor = True
         '
         'GroupBox3
         '
@@ -623,7 +623,7 @@ Partial Class frmmain
         Me.Controls.Add(Me.rtxt阿里客户)
         Me.Controls.Add(Me.btn停止)
         Me.Controls.Add(Me.GroupBox3)
-        Me.Controls.Add(Me.bun提交)
+        Me.Controls.Add(Me.btn提交)
         Me.Controls.Add(Me.GroupBox2)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.PictureBox1)
@@ -659,7 +659,7 @@ Partial Class frmmain
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents cbo引擎 As System.Windows.Forms.ComboBox
-    Friend WithEvents bun提交 As System.Windows.Forms.Button
+    Friend WithEvents btn提交 As System.Windows.Forms.Button
     Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label

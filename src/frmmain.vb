@@ -191,7 +191,7 @@ Public Class frmmain
             Dim reader As New IO.StreamReader(web阿里巴巴.DocumentStream, System.Text.Encoding.GetEncoding(web阿里巴巴.Document.Encoding))
             Dim s1 As String = reader.ReadToEnd
             rtxt阿里巴巴.Text = s1
-            ' UseVisualStyleBackColor doubles as a run flag. bun提交 sets it True so the loaded
+            ' UseVisualStyleBackColor doubles as a run flag. btn提交 sets it True so the loaded
             ' search page is only shown; btn全启动 sets it False so pages are harvested.
             If btn全启动.UseVisualStyleBackColor = False Then
                 '处理s，并填入数据库
@@ -362,7 +362,7 @@ Public Class frmmain
     Private Sub cbo省_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbo省.SelectedIndexChanged
         Me.GetCity(Me.cbo省, Me.cbo市)
     End Sub
-    Private Sub bun提交_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bun提交.Click
+    Private Sub btn提交_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn提交.Click
         DataGridView1.Rows.Clear()   '清空数据表
         slint_row = 0
 

@@ -10,7 +10,7 @@ Public Class HarvestTests
         main.cbo市.Text = city
         main.cbo经营模式.SelectedItem = mode
         main.cbo会员等级.SelectedItem = level
-        main.bun提交.PerformClick()
+        main.btn提交.PerformClick()
         Return main
     End Function
 
@@ -44,7 +44,7 @@ Public Class HarvestTests
                            Using main As New frmmain
                                main.Show()
                                main.txt起始页.Text = ""
-                               main.bun提交.PerformClick()
+                               main.btn提交.PerformClick()
                                Assert.EndsWith("&beginPage=0", main.txt网址.Text)
                            End Using
                        End Sub)
