@@ -1,5 +1,5 @@
 Public Class frmshow
-    Private byt完成 As Boolean
+    Private mbln完成 As Boolean
     ''' <summary>
     ''' Fetches the page for frmlu through LobDotCn, then clears frmlu so the next request does not
     ''' reuse it, and closes at once.
@@ -11,13 +11,13 @@ Public Class frmshow
         Me.Close()
     End Sub
     ''' <summary>
-    ''' A fallback read after 60 seconds. byt完成 lets only one of this and DocumentCompleted store
+    ''' A fallback read after 60 seconds. mbln完成 lets only one of this and DocumentCompleted store
     ''' the HTML.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Try
-            If byt完成 = False Then
-                byt完成 = True
+            If mbln完成 = False Then
+                mbln完成 = True
                 Dim sr As New System.IO.StreamReader(web阿里客户.DocumentStream, System.Text.Encoding.GetEncoding(web阿里客户.Document.Encoding))
                 frmshowgethtml = sr.ReadToEnd()
                 web阿里客户.Dispose()
@@ -33,8 +33,8 @@ Public Class frmshow
             ' DocumentCompleted can fire once per frame, so only the Complete state is read,
             ' decoded with the document's own charset.
             If web阿里客户.ReadyState = WebBrowserReadyState.Complete Then
-                If byt完成 = False Then
-                    byt完成 = True
+                If mbln完成 = False Then
+                    mbln完成 = True
                     Dim sr As New System.IO.StreamReader(web阿里客户.DocumentStream, System.Text.Encoding.GetEncoding(web阿里客户.Document.Encoding))
                     frmshowgethtml = sr.ReadToEnd()
                     web阿里客户.Dispose()

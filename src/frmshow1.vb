@@ -1,11 +1,11 @@
 Public Class frmshow1
-    Private byt完成 As Boolean
+    Private mbln完成 As Boolean
     Private Sub web阿里客户_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles web阿里客户.DocumentCompleted
         Try
             ' Only the Complete state is read, because DocumentCompleted can fire once per frame.
             If web阿里客户.ReadyState = WebBrowserReadyState.Complete Then
-                If byt完成 = False Then
-                    byt完成 = True
+                If mbln完成 = False Then
+                    mbln完成 = True
                     Dim sr As New System.IO.StreamReader(web阿里客户.DocumentStream, System.Text.Encoding.GetEncoding(web阿里客户.Document.Encoding))
                     frmshowgethtml1 = sr.ReadToEnd()
                     web阿里客户.Dispose()
@@ -30,13 +30,13 @@ Public Class frmshow1
     End Sub
 
     ''' <summary>
-    ''' A fallback read after 60 seconds. byt完成 lets only one of this and DocumentCompleted store
+    ''' A fallback read after 60 seconds. mbln完成 lets only one of this and DocumentCompleted store
     ''' the HTML.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Try
-            If byt完成 = False Then
-                byt完成 = True
+            If mbln完成 = False Then
+                mbln完成 = True
                 Dim sr As New System.IO.StreamReader(web阿里客户.DocumentStream, System.Text.Encoding.GetEncoding(web阿里客户.Document.Encoding))
                 frmshowgethtml1 = sr.ReadToEnd()
                 web阿里客户.Dispose()
