@@ -95,7 +95,7 @@ Public Class frmmain
         Dim MyWebHtml As String = ""
         Try
             Dim myRequest As System.Net.HttpWebRequest = System.Net.HttpWebRequest.Create(Url)
-            myRequest.Timeout = "30000"
+            myRequest.Timeout = 30000
             myRequest.Headers.Set("Pragma", "no-cache")
             Dim myResponse As System.Net.HttpWebResponse = myRequest.GetResponse()
             Dim streamReceive As System.IO.Stream = myResponse.GetResponseStream
@@ -115,7 +115,7 @@ Public Class frmmain
         Dim str1 As String
         Try
             Dim myHttpWeb As System.Net.HttpWebRequest = System.Net.WebRequest.Create(Url)
-            myHttpWeb.ContentType = "text/html;charset=GB3212"
+            myHttpWeb.ContentType = "text/html;charset=GB2312"
 
             Dim myHttpWebResponse As System.Net.HttpWebResponse = myHttpWeb.GetResponse
             Dim stream As System.IO.Stream = myHttpWebResponse.GetResponseStream
@@ -156,19 +156,19 @@ Public Class frmmain
     ''' throw.
     ''' </summary>
     Public Function get_alibabapage(ByVal lstr_regexvalue As String) As Integer
-        Dim lstr_url As String
-        Dim lstr_pagenum As Double
+        Dim lstr_pagenum As String
+        Dim lint_pagenum As Integer
 
         Dim regex1 As New Regex("共[^\s]*页</span>到")
         Dim match1 As Match = regex1.Match(lstr_regexvalue)
         Do While match1.Success
-            lstr_url = Replace(match1.Value, "共", "")
-            lstr_url = Replace(lstr_url, "页</span>到", "")
-            lstr_pagenum = CInt(lstr_url)
+            lstr_pagenum = Replace(match1.Value, "共", "")
+            lstr_pagenum = Replace(lstr_pagenum, "页</span>到", "")
+            lint_pagenum = CInt(lstr_pagenum)
             match1 = match1.NextMatch()
         Loop
 
-        Return CInt(lstr_pagenum)
+        Return lint_pagenum
 
     End Function
     Public Function get_alibaba(ByVal lstr_regexvalue As String) As String
@@ -602,7 +602,7 @@ Public Class frmmain
             ' Every space, tab and line break is stripped here, so the patterns below must be
             ' written with no spaces at all, for example class="membername"target="_blank" with
             ' the attributes run together.
-            lstr_s1 = lstr_s1.Replace("&nbsp;", "").Replace(vbLf, "").Replace(vbCr, "").Replace(vbCrLf, "").Replace(" ", "").Replace(Chr(9), "").Replace(vbTab, "").Replace(" ", "")
+            lstr_s1 = lstr_s1.Replace("&nbsp;", "").Replace(vbLf, "").Replace(vbCr, "").Replace(vbCrLf, "").Replace(" ", "").Replace(vbTab, "").Replace(" ", "")
             Debug.Print(lstr_s1)
 
             ' Column indexes follow the designer order: 1 company name, 3 contact, 5 phone, 6
@@ -633,9 +633,7 @@ Public Class frmmain
         Dim Match1 As Match
         Dim regex2 As New Regex(regstring.Replace(vbCrLf, ""), RegexOptions.Multiline)
         Match1 = regex2.Match(strhtml.Replace(vbCrLf, ""))
-        Dim val3 As String = Nothing
-        val3 = Match1.Value.ToString.Trim()
-        getMystring = val3
+        getMystring = Match1.Value.Trim()
     End Function
     ''' <summary>
     ''' This is a sequential chain: each loaded contact page is parsed, and the next address is
@@ -677,8 +675,7 @@ Public Class frmmain
     End Sub
 
     Private Sub btn导出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn导出.Click
-        Dim bln As Boolean
-        bln = daochu(DataGridView2)
+        daochu(DataGridView2)
     End Sub
     Public Function daochu(ByVal x As DataGridView) As Boolean
 
@@ -688,7 +685,6 @@ Public Class frmmain
         End If
         Dim xlApp As Object, xlBook As Object
         Dim i As Integer  '列
-        Dim k As Integer   '行
         xlApp = CreateObject("Excel.Application")
         xlBook = xlApp.workbooks.add
         '加上标题
