@@ -16,7 +16,7 @@ Public Class frmshow2
             If web阿里客户.ReadyState = WebBrowserReadyState.Complete Then
                 If mbln完成 = False Then
                     mbln完成 = True
-                    Dim webStreamReader As New StreamReader((web阿里客户.DocumentStream), System.Text.Encoding.GetEncoding(web阿里客户.Document.Encoding))
+                    Dim webStreamReader As New StreamReader(web阿里客户.DocumentStream, System.Text.Encoding.GetEncoding(web阿里客户.Document.Encoding))
                     frmshowgethtml2 = webStreamReader.ReadToEnd()
                     web阿里客户.Dispose()
                     Me.Dispose()
@@ -43,7 +43,7 @@ Public Class frmshow2
         Try
             If mbln完成 = False Then
                 mbln完成 = True
-                Dim webStreamReader As New StreamReader((web阿里客户.DocumentStream), System.Text.Encoding.GetEncoding(web阿里客户.Document.Encoding))
+                Dim webStreamReader As New StreamReader(web阿里客户.DocumentStream, System.Text.Encoding.GetEncoding(web阿里客户.Document.Encoding))
                 frmshowgethtml2 = webStreamReader.ReadToEnd()
                 web阿里客户.Dispose()
                 Me.Dispose()
