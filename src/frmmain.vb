@@ -17,7 +17,7 @@ Public Class frmmain
     Dim City(34) As String  '各省所属城市
     Dim Province(34) As String   '省
     Dim engine(10) As String   '引擎
-    Dim Sblu_第一次 As Boolean
+    Dim Sbln_第一次 As Boolean
     ''' <summary>
     ''' Index of the last address in list客户地址.
     ''' </summary>
@@ -543,8 +543,8 @@ Public Class frmmain
 
         ' Only the first call starts the worker forms and the timer. After that the flag stays
         ' set, so later calls only append links.
-        If Sblu_第一次 = False Then
-            Sblu_第一次 = True
+        If Sbln_第一次 = False Then
+            Sbln_第一次 = True
             ' Val of the thread count decides how many workers start. Values above 3 still start
             ' only three. A worker whose index is past the last link is skipped.
             If Val(txt线程.Text) >= 1 Then
